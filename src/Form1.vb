@@ -373,7 +373,17 @@ Public Class Form1
 
         ' The list files are read as Windows-1252. The first pass only counts records for the
         ' progress label.
-        R = My.Computer.FileSystem.OpenTextFileReader(Ruta + "\RecibosEmail.txt", System.Text.Encoding.GetEncoding(1252))
+        Try
+            R = My.Computer.FileSystem.OpenTextFileReader(Ruta + "\RecibosEmail.txt", System.Text.Encoding.GetEncoding(1252))
+        Catch ex As Exception
+
+            Using New Centered_MessageBox(Me)
+                MessageBox.Show("No hay nada que enviar.", "MIRELOR-MAIL", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End Using
+
+            Application.ExitThread()
+            Exit Sub
+        End Try
 
         NumeroDeRecibos = 0
 
@@ -395,17 +405,7 @@ Public Class Form1
 
         Co.Open()
 
-        Try
-            R = My.Computer.FileSystem.OpenTextFileReader(Ruta + "\RecibosEmail.txt", System.Text.Encoding.GetEncoding(1252))
-        Catch ex As Exception
-
-            Using New Centered_MessageBox(Me)
-                MessageBox.Show("No hay nada que enviar.", "MIRELOR-MAIL", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            End Using
-
-            Application.ExitThread()
-            Exit Sub
-        End Try
+        R = My.Computer.FileSystem.OpenTextFileReader(Ruta + "\RecibosEmail.txt", System.Text.Encoding.GetEncoding(1252))
 
         Do While Not R.EndOfStream
 
@@ -629,6 +629,8 @@ Public Class Form1
                     CodigoAsc = Asc(Mid(Mensaje, Donde - 1))
                     If CodigoAsc > 64 And CodigoAsc < 91 Then
                         Letras = UCase(Letras)
+                    Else
+                        Letras = LCase(Letras)
                     End If
                     Mensaje = Strings.Left(Mensaje, Donde - 1) & Letras & Mid(Mensaje, Donde + 2)
                 End If
