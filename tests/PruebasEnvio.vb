@@ -17,6 +17,7 @@ Public Class PruebasEnvio
     Public Sub New()
 
         Dim Fichero As String
+        Dim Limite As Date
 
         Directory.CreateDirectory(Path.Combine(Carpeta, "PDF"))
         For Each Fichero In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
@@ -31,7 +32,7 @@ Public Class PruebasEnvio
         Call Ejecuta("INSERT INTO Socios VALUES (?, ?, ?, ?)", 18, "Alex Pérez", "alex@example.com", "O")
 
         Correo = Process.Start("/usr/bin/aiosmtpd", "-n -l 127.0.0.1:2526 -c aiosmtpd.handlers.Mailbox " & Path.Combine(Carpeta, "correo"))
-        Dim Limite As Date = Now.AddSeconds(10)
+        Limite = Now.AddSeconds(10)
         Do
             Try
                 Using New Net.Sockets.TcpClient("127.0.0.1", 2526)
@@ -205,11 +206,13 @@ Public Class PruebasEnvio
 
         Dim Mensajes As New Dictionary(Of String, String)
         Dim Fichero As String
+        Dim Texto As String
         Dim Nuevos As String = Path.Combine(Carpeta, "correo", "new")
 
         If Directory.Exists(Nuevos) Then
             For Each Fichero In Directory.GetFiles(Nuevos)
-                Mensajes.Add(Cabecera(File.ReadAllText(Fichero), "To"), File.ReadAllText(Fichero))
+                Texto = File.ReadAllText(Fichero)
+                Mensajes.Add(Cabecera(Texto, "To"), Texto)
             Next
         End If
         Return Mensajes
