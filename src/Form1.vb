@@ -109,6 +109,9 @@ Public Class Form1
             End If
         End Try
 
+        Mensaje.Attachments.Dispose()
+        Cliente.Dispose()
+
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -141,16 +144,19 @@ Public Class Form1
                     MsgBox("Upss!, parece que no esta conectado a internet", MsgBoxStyle.Critical, "MIRELOR-MAIL")
                     BorraTxt()
                     Application.ExitThread()
+                    Exit Sub
                 End If
             Catch ex As NetworkInformation.PingException
                 MsgBox("Upss!, parece que no esta conectado a internet" & vbNewLine & vbNewLine & ex.Message, MsgBoxStyle.Critical, "MIRELOR-MAIL")
                 BorraTxt()
                 Application.ExitThread()
+                Exit Sub
             End Try
         Else
             MsgBox("Upss!, parece que no esta conectado a internet", MsgBoxStyle.Critical, "MIRELOR-MAIL")
             BorraTxt()
             Application.ExitThread()
+            Exit Sub
         End If
 
 
@@ -202,6 +208,9 @@ Public Class Form1
             NombreEmpresa = dr.Item("Nombre")
 
         End While
+
+        dr.Close()
+        Co.Close()
 
         Contrasena = Decripta(Contrasena) ' Desencriptamos
 
@@ -346,6 +355,10 @@ Public Class Form1
                     MsgBox("Email no enviado" & Nombre & " " & Email, MsgBoxStyle.Critical, "MIRELOR-MAIL")
                 End If
 
+                If Cancelar Then
+                    Exit While
+                End If
+
             End If
         End While
 
@@ -429,12 +442,16 @@ Public Class Form1
 
             dr = Cu.ExecuteReader()
 
-            ' The member code must exist in Socios, or reading the fields below fails.
-            dr.Read()
+            ' A member code that is not in Socios has no address, so its receipt is skipped.
+            If Not dr.Read() Then
+                dr.Close()
+                Continue Do
+            End If
 
             Email = dr.Item("Ema")
             Nombre = dr.Item("Nom")
             Sexo = dr.Item("Sex")
+            dr.Close()
 
             Label5.Visible = True
             Label12.Visible = True
@@ -581,6 +598,7 @@ Public Class Form1
                 Sexo = dr.Item("Sex")
                 Nombre = dr.Item("Nom")
             End While
+            dr.Close()
 
             Label5.Visible = True
             Label12.Visible = True

@@ -78,6 +78,10 @@ Public Class OleDbDataReader
         Return Lector.Read()
     End Function
 
+    Public Sub Close()
+        Lector.Close()
+    End Sub
+
     Default Public ReadOnly Property Item(Columna As String) As Object
         Get
             Return Lector(Columna)
