@@ -124,11 +124,11 @@ Public Class Form1
                 MsgBox("MIRELOR-MAIL es un módulo de uso exclusivo con MIRELOR-GIMNASIOS", MsgBoxStyle.Critical, "MIRELOR-MAIL")
                 End
             End If
-            var1 = My.Application.CommandLineArgs(0)
-            var2 = My.Application.CommandLineArgs(1)
-            var3 = My.Application.CommandLineArgs(2)
+            Llamador = My.Application.CommandLineArgs(0)
+            Modo = My.Application.CommandLineArgs(1)
+            VersionPrograma = My.Application.CommandLineArgs(2)
 
-            Me.Text = " MIRELOR-GIMNASIOS Ver.:" + var3 + "                          MÓDULO DE ENVÍO  DE EMAIL"
+            Me.Text = " MIRELOR-GIMNASIOS Ver.:" + VersionPrograma + "                          MÓDULO DE ENVÍO  DE EMAIL"
 
         Else
             MsgBox("MIRELOR-MAIL es un módulo de uso exclusivo con MIRELOR-GIMNASIOS", MsgBoxStyle.Critical, "MIRELOR-MAIL")
@@ -710,15 +710,15 @@ Public Class Form1
 
     ''' <summary>
     ''' Starts the selected mode after the form is shown, so the progress box is on screen while
-    ''' sending. Any other value of var2 sends nothing.
+    ''' sending. Any other value of Modo sends nothing.
     ''' </summary>
     Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
 
-        If var2 = "1" Then
+        If Modo = "1" Then
             Button1_Click(Me, e)
         End If
 
-        If var2 = "2" Then
+        If Modo = "2" Then
             Button3_Click(Me, e)
         End If
 
@@ -730,13 +730,13 @@ Public Class Form1
     ''' </summary>
     Private Sub BorraTxt()
 
-        If var2 = "1" Then
+        If Modo = "1" Then
             If File.Exists(Ruta + "\EnviosEmail.txt") Then
                 File.Delete(Ruta + "\EnviosEmail.txt")
             End If
         End If
 
-        If var2 = "2" Then
+        If Modo = "2" Then
             If File.Exists(Ruta + "\RecibosEmail.txt") Then
                 File.Delete(Ruta + "\RecibosEmail.txt")
             End If

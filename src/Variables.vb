@@ -3,7 +3,7 @@
 ''' </summary>
 Public Module Variables
 
-    Public var1, var2, var3 As String
+    Public Llamador, Modo, VersionPrograma As String
     Public Ruta, Sql As String
     Public ServidorSmtp, EmailCorreo, RemitenteEmail As String
     ' SslCorreo 0 sends without SSL; any other value uses it.
