@@ -44,13 +44,11 @@ Public Class Form1
         Mensaje.IsBodyHtml = False
         Mensaje.Priority = System.Net.Mail.MailPriority.High
 
-        Dim Nombrefichero As String = Adjunto
-
         ' Errors while building the attachment are swallowed. The attachment is added below only
         ' when the file exists, so an empty or missing Adjunto sends the mail without one.
         Try
 
-            Data = New System.Net.Mail.Attachment(Nombrefichero, "application/octet-stream")
+            Data = New System.Net.Mail.Attachment(Adjunto, "application/octet-stream")
 
         Catch ex As Exception
 
@@ -58,7 +56,7 @@ Public Class Form1
 
         Mensaje.Attachments.Clear()
 
-        If File.Exists(Nombrefichero) Then
+        If File.Exists(Adjunto) Then
             Mensaje.Attachments.Add(Data)
         End If
 
@@ -75,7 +73,7 @@ Public Class Form1
         End If
 
         Dim mas As String
-        Dim t As Integer
+        Dim Respuesta As DialogResult
         ' Mal is reset before every send, so it reflects only this message.
         Mal = False
 
@@ -96,15 +94,14 @@ Public Class Form1
             Using New Centered_MessageBox(Me)
 
                 ' Cancel is the default button, so pressing Enter stops the batch.
-                t = MessageBox.Show("Email no envíado: " & ex.Message & vbNewLine & vbNewLine & Nombre & vbNewLine & vbNewLine & mas & vbNewLine & vbNewLine & "Desea cancelar la operación ?",
+                Respuesta = MessageBox.Show("Email no envíado: " & ex.Message & vbNewLine & vbNewLine & Nombre & vbNewLine & vbNewLine & mas & vbNewLine & vbNewLine & "Desea cancelar la operación ?",
                                     "MIRELOR-MAIL",
                                     MessageBoxButtons.OKCancel,
                                     MessageBoxIcon.Error,
                                     MessageBoxDefaultButton.Button2)
             End Using
 
-            ' A result of 2 is DialogResult.Cancel.
-            If t = 2 Then
+            If Respuesta = DialogResult.Cancel Then
                 Cancelar = True
             End If
         End Try
