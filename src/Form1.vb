@@ -136,8 +136,8 @@ Public Class Form1
             Try
                 ' Pings with a one-second timeout. On failure, BorraTxt deletes the pending list
                 ' for this mode.
-                Dim V = My.Computer.Network.Ping("www.google.es", 1000)
-                If Not V Then
+                Dim Responde = My.Computer.Network.Ping("www.google.es", 1000)
+                If Not Responde Then
                     MsgBox("Upss!, parece que no esta conectado a internet", MsgBoxStyle.Critical, "MIRELOR-MAIL")
                     BorraTxt()
                     Application.ExitThread()
@@ -216,53 +216,53 @@ Public Class Form1
         Dim NombreServidorSmtp As String
 
         ' For the providers listed below, the host is pinged as configured.
-        Dim bol As Boolean = False
+        Dim ServidorConocido As Boolean = False
 
         If InStr(UCase(ServidorSmtp), "GMAIL") <> 0 Then
-            bol = True
+            ServidorConocido = True
         End If
 
         If InStr(UCase(ServidorSmtp), "OUTLOOK") <> 0 Then
-            bol = True
+            ServidorConocido = True
         End If
 
         If InStr(UCase(ServidorSmtp), "LIVE") <> 0 Then
-            bol = True
+            ServidorConocido = True
         End If
 
         If InStr(UCase(ServidorSmtp), "YAHOO") <> 0 Then
-            bol = True
+            ServidorConocido = True
         End If
 
         If InStr(UCase(ServidorSmtp), "TERRA") <> 0 Then
-            bol = True
+            ServidorConocido = True
         End If
 
         If InStr(UCase(ServidorSmtp), "ORANGE") <> 0 Then
-            bol = True
+            ServidorConocido = True
         End If
 
         If InStr(UCase(ServidorSmtp), "VODAFONE") <> 0 Then
-            bol = True
+            ServidorConocido = True
         End If
 
         If InStr(UCase(ServidorSmtp), "TELEFONICA") <> 0 Then
-            bol = True
+            ServidorConocido = True
         End If
 
         NombreServidorSmtp = ServidorSmtp
 
         ' For any other host, a leading "smtp." is dropped before pinging. For example,
         ' "smtp.midominio.es" becomes "midominio.es".
-        If Not bol Then
+        If Not ServidorConocido Then
             If UCase(Strings.Left(ServidorSmtp, 5)) = "SMTP." Then
                 NombreServidorSmtp = Mid(ServidorSmtp, 6)
             End If
         End If
 
         Try
-            Dim V = My.Computer.Network.Ping(NombreServidorSmtp, 1000)
-            If Not V Then
+            Dim Responde = My.Computer.Network.Ping(NombreServidorSmtp, 1000)
+            If Not Responde Then
                 MsgBox("Upss!, parece que el servidor " & ServidorSmtp & " no contesta", MsgBoxStyle.Critical, "MIRELOR-MAIL")
                 BorraTxt()
                 Application.ExitThread()
