@@ -433,7 +433,6 @@ Public Class Form1
 
             Cu = New OleDbCommand(Sql, Co)
             Cu.Parameters.AddWithValue("?", If(Socio, ""))
-            Dim Cu2 = New OleDbCommand()
 
             Dim dr As OleDbDataReader
 
@@ -580,7 +579,6 @@ Public Class Form1
 
             Cu = New OleDbCommand(Sql, Co)
             Cu.Parameters.AddWithValue("?", If(Socio, ""))
-            Dim Cu2 = New OleDbCommand()
 
             Dim dr As OleDbDataReader
 
